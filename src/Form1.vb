@@ -33,7 +33,7 @@ Public Class Form1
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDB_Button.Click
         OpenFileDialog1.Filter = "DB files (*.mdf)|*.mdf"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
         Dim tmpInput = OpenFileDialog1.FileName
         ' Cancelling leaves FileName empty, which equals Nothing in VB, so nothing is copied but
         ' the closing message still shows.
@@ -69,7 +69,7 @@ Public Class Form1
 
     Private Sub BackUPDB_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackUPDB_Button.Click
         SaveFileDialog1.Filter = "DB files (*.mdf)|*.mdf"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then SaveFileDialog1.FileName = ""
         Dim tmpOutput = SaveFileDialog1.FileName
         If (tmpOutput <> Nothing) Then
             wait.Visible = True
