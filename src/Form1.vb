@@ -31,7 +31,7 @@ Public Class Form1
     ''' Copies the chosen .mdf into the application folder as XT_db.inst, then runs the installer on
     ''' that folder and waits for it.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDB_Button.Click
+    Private Sub LoadDB_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDB_Button.Click
         OpenFileDialog1.Filter = "DB files (*.mdf)|*.mdf"
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
         Dim tmpInput = OpenFileDialog1.FileName
