@@ -44,15 +44,15 @@ Public Class Form1
             Dim tmpOutput As String
             Dim tmpDir As String
             Dim tmpName As String
-            tmpDir = Strings.Left(CStr(tmpInput), CInt(CStr(tmpInput).LastIndexOf("\")) + 1)
-            tmpName = Strings.Right(CStr(tmpInput), Len(CStr(tmpInput)) - Len(tmpDir))
+            tmpDir = Strings.Left(tmpInput, tmpInput.LastIndexOf("\") + 1)
+            tmpName = Strings.Right(tmpInput, Len(tmpInput) - Len(tmpDir))
             tmpName = DBName + DBInstallExtension
             tmpOutput = XTDBDirectoryPath & "\" & tmpName
             If (System.IO.File.Exists(tmpOutput)) Then
                 ' A read-only target would make the overwriting copy fail.
                 System.IO.File.SetAttributes(tmpOutput, System.IO.FileAttributes.Normal)
             End If
-            System.IO.File.Copy(CStr(tmpInput), CStr(tmpOutput), True)
+            System.IO.File.Copy(tmpInput, tmpOutput, True)
             ' Waits at most 400000 ms (400 s), then goes on while the installer may still run.
             Shell(InstallerProgramPath & " " & XTDBDirectoryPath, AppWinStyle.NormalFocus, True, 400000)
         End If
@@ -80,7 +80,7 @@ Public Class Form1
             tmpValue = Shell(UnInstallerProgramPath & " " & XTDBDirectoryPath, AppWinStyle.NormalFocus, True, 100000)
             tmpInput = XTDBDirectoryPath & "\" & DBName & ".mdf"
             Try
-                System.IO.File.Copy(CStr(tmpInput), CStr(tmpOutput), True)
+                System.IO.File.Copy(CStr(tmpInput), tmpOutput, True)
             Catch
                 wait.Visible = False
                 Me.Refresh()
