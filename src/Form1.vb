@@ -74,10 +74,9 @@ Public Class Form1
         If (tmpOutput <> Nothing) Then
             wait.Visible = True
             Me.Refresh()
-            Dim tmpValue
             Dim tmpInput
             ' Order is detach, copy, reattach; the .mdf can only be copied once detached.
-            tmpValue = Shell(UnInstallerProgramPath & " " & XTDBDirectoryPath, AppWinStyle.NormalFocus, True, 100000)
+            Shell(UnInstallerProgramPath & " " & XTDBDirectoryPath, AppWinStyle.NormalFocus, True, 100000)
             tmpInput = XTDBDirectoryPath & "\" & DBName & ".mdf"
             Try
                 System.IO.File.Copy(CStr(tmpInput), tmpOutput, True)
@@ -87,7 +86,7 @@ Public Class Form1
                 MsgBox("Process Ended. You have to reactivate the DB manually using the LoadDB Button.")
                 Exit Sub
             End Try
-            tmpValue = Shell(InstallerProgramPath & " " & XTDBDirectoryPath & " ; ; true", AppWinStyle.NormalFocus, True, 100000)
+            Shell(InstallerProgramPath & " " & XTDBDirectoryPath & " ; ; true", AppWinStyle.NormalFocus, True, 100000)
         End If
         wait.Visible = False
         Me.Refresh()
